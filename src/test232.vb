@@ -63,6 +63,9 @@ Public Class test232
         Dim port As String
         port = LB1.Text
         Try
+            If TestPort.IsOpen Then
+                TestPort.Close()
+            End If
             TestPort = New System.IO.Ports.SerialPort(port, 9600, IO.Ports.Parity.None, 8, IO.Ports.StopBits.One)
             TestPort.Handshake = IO.Ports.Handshake.None
             TestPort.ReadBufferSize = 128000
@@ -116,12 +119,12 @@ Public Class test232
         Dim TotalStream As Integer
         txtPortStatus.Text = "running stream out"
 
-        TotalStream = tbIteration.Text
         ' Cleared before each run so an Escape pressed during an earlier stream does not stop this
         ' one.
         OutStop = False
 
         Try
+            TotalStream = tbIteration.Text
 
             If (TestPort.IsOpen) Then
                 ' The count runs down to 1, so a count of 0 or less sends nothing.

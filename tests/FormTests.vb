@@ -31,6 +31,10 @@ Public Class FormTests
     Public Sub ClickingAPortOpensIt()
         ClickPort(Loopback)
         Assert.Equal("open", Form.txtPortStatus.Text)
+        ' Clicking another port lets go of the one that was open.
+        Dim first = Form.TestPort
+        ClickPort("/dev/ttyUSB9")
+        Assert.False(first.IsOpen)
     End Sub
 
     <Fact>
@@ -87,6 +91,9 @@ Public Class FormTests
     Public Sub ErrorPathsShowTheirStatus()
         Form.Button2.PerformClick()
         Assert.Equal("Closed", Form.txtPortStatus.Text)
+        Form.tbIteration.Text = ""
+        Form.Button2.PerformClick()
+        Assert.Equal("Conversion from string """" to type 'Integer' is not valid.", Form.txtPortStatus.Text)
         ClickPort("/dev/ttyUSB9")
         Assert.NotEqual("open", Form.txtPortStatus.Text)
         Assert.NotEmpty(Form.txtPortStatus.Text)
