@@ -15,7 +15,7 @@ Public Class test232
 
     Private Sub test232_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' The form gets this key before its controls only because KeyPreview is True.
-        If e.KeyCode = 27 Then 'if escape key is pressed
+        If e.KeyCode = Keys.Escape Then 'if escape key is pressed
             OutStop = True
         End If
 
@@ -48,7 +48,7 @@ Public Class test232
                 If (TestPort.IsOpen <> False) Then
                 Else
                     TestPort.Open()
-                    TestPort.WriteLine(Chr(13) + Chr(10))
+                    TestPort.WriteLine(vbCrLf)
                     ' this will return if it is an OSRVE
                     Dim tmp As String = TestPort.ReadLine
                 End If
@@ -89,7 +89,7 @@ Public Class test232
 
             If (TestPort.IsOpen = True) Then
 
-                TestPort.Write("Working" + Chr(13) + Chr(10))
+                TestPort.Write("Working" + vbCrLf)
                 tb = TestPort.ReadLine
                 ' ReadLine waits at most the 500 ms ReadTimeout set when the port was opened, and
                 ' the resulting error text is shown as the status. A reply shorter than the seven
