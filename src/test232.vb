@@ -33,24 +33,19 @@ Public Class test232
 
     End Sub
     Private Sub txtTestPort_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Dim Cnt As Integer
-        Cnt = 0
         Try
             TestPort = New System.IO.Ports.SerialPort("com1", 9600, IO.Ports.Parity.None, 8, IO.Ports.StopBits.One)
             TestPort.Handshake = IO.Ports.Handshake.None
             TestPort.ReadBufferSize = 128000
             TestPort.DiscardNull = True
-            Dim ChangePort As String
 
             For Each sPort As String In My.Computer.Ports.SerialPortNames
-                ChangePort = sPort
-                TestPort.PortName = ChangePort.ToString
-                If (TestPort.IsOpen <> False) Then
-                Else
+                TestPort.PortName = sPort
+                If Not TestPort.IsOpen Then
                     TestPort.Open()
                     TestPort.WriteLine(vbCrLf)
                     ' this will return if it is an OSRVE
-                    Dim tmp As String = TestPort.ReadLine
+                    TestPort.ReadLine()
                 End If
             Next
 
@@ -60,13 +55,11 @@ Public Class test232
     End Sub
 
     Private Sub LB1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LB1.SelectedIndexChanged
-        Dim port As String
-        port = LB1.Text
         Try
             If TestPort.IsOpen Then
                 TestPort.Close()
             End If
-            TestPort = New System.IO.Ports.SerialPort(port, 9600, IO.Ports.Parity.None, 8, IO.Ports.StopBits.One)
+            TestPort = New System.IO.Ports.SerialPort(LB1.Text, 9600, IO.Ports.Parity.None, 8, IO.Ports.StopBits.One)
             TestPort.Handshake = IO.Ports.Handshake.None
             TestPort.ReadBufferSize = 128000
             ' Bounds how long Test Port waits for the echo when no loopback plug is fitted.
