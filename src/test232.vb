@@ -76,18 +76,18 @@ Public Class test232
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim tb As String
+        Dim reply As String
         txtPortStatus.Text = ""
         Try
 
             If (TestPort.IsOpen = True) Then
 
                 TestPort.Write("Working" + vbCrLf)
-                tb = TestPort.ReadLine
+                reply = TestPort.ReadLine
                 ' ReadLine waits at most the 500 ms ReadTimeout set when the port was opened, and
                 ' the resulting error text is shown as the status. A reply shorter than the seven
                 ' characters of "Working" also ends up there.
-                txtPortStatus.Text = tb.Substring(0, 7)
+                txtPortStatus.Text = reply.Substring(0, 7)
 
             Else
                 MsgBox("click on a port to open before testing")
